@@ -1,8 +1,8 @@
 namespace IxmeVia
 {
     /// <summary>
-    /// Pointers and device-context handles are passed as 32-bit int, so these declarations only
-    /// hold in a 32-bit process.
+    /// The DIB pointer is passed as IntPtr, so DIB_Line and DIB_Clear hold in 32-bit and 64-bit
+    /// processes; BitBlt's device-context handles are still 32-bit int.
     /// </summary>
     internal static class LORVARA_APIs
     {
@@ -11,10 +11,10 @@ namespace IxmeVia
         /// pixel.
         /// </summary>
         [System.Runtime.InteropServices.DllImportAttribute("LORVARA_Library.dll", EntryPoint = "DIB_Line", ExactSpelling = true, CharSet = System.Runtime.InteropServices.CharSet.Ansi, SetLastError = true)]
-        public static extern void DIB_Line(int DIB_BitmapDataPtr, int DIB_Width, int DIB_Height, int DIB_ScanLength, int X1, int Y1, int X2, int Y2, byte Color_Red, byte Color_Green, byte Color_Blue);
+        public static extern void DIB_Line(System.IntPtr DIB_BitmapDataPtr, int DIB_Width, int DIB_Height, int DIB_ScanLength, int X1, int Y1, int X2, int Y2, byte Color_Red, byte Color_Green, byte Color_Blue);
 
         [System.Runtime.InteropServices.DllImportAttribute("LORVARA_Library.dll", EntryPoint = "DIB_Clear", ExactSpelling = true, CharSet = System.Runtime.InteropServices.CharSet.Ansi, SetLastError = true)]
-        public static extern void DIB_Clear(int DIB_BitmapDataPtr, int DIB_Width, int DIB_Height, int DIB_ScanLength, byte Color_Red, byte Color_Green, byte Color_Blue);
+        public static extern void DIB_Clear(System.IntPtr DIB_BitmapDataPtr, int DIB_Width, int DIB_Height, int DIB_ScanLength, byte Color_Red, byte Color_Green, byte Color_Blue);
 
         /// <summary>
         /// BitBlt returns zero on failure; SetLastError lets Marshal.GetLastWin32Error report why.

@@ -45,7 +45,7 @@ Public Class FFTEngine
         FFTTime = (EndTime - StartTime) / (LoopCount / 1000)
     End Sub
 
-    Public Sub New(NewFFTLength As Long, FFTPatient As Boolean, EngineType As Integer)
+    Public Sub New(NewFFTLength As Long, FFTPatient As Boolean, Optional EngineType As Integer = 0)
 
         ClearUp()
         FFTLength = NewFFTLength

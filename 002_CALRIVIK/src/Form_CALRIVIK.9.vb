@@ -154,12 +154,12 @@ Partial Public Class Form_CALRIVIK
         Timer_DelayDraw.Enabled = False
     End Sub
 
-    Private Sub Form_CALRIVIK_ResizeEnd(sender As Object, e As System.EventArgs)
+    Private Sub Form_CALRIVIK_ResizeEnd(sender As Object, e As System.EventArgs) Handles Me.ResizeEnd
         Timer_DelayDraw.Enabled = True
         FormChangeSize()
     End Sub
 
-    Private Sub Form_CALRIVIK_SizeChanged(sender As Object, e As System.EventArgs)
+    Private Sub Form_CALRIVIK_SizeChanged(sender As Object, e As System.EventArgs) Handles Me.SizeChanged
         Timer_DelayDraw.Enabled = True
         FormChangeSize()
     End Sub

@@ -110,6 +110,7 @@ Module AWG
 
         'Update phase
         APIs.AWG_GetPhase(Channel, WFM_Phase(Channel))
+        WFM_Phase(Channel) = WFM_Phase(Channel) / Math.PI * 180    'Convert to degrees
         Form_CALRIVIK.NumUD_AWG_WFMPhase.Value = WFM_Phase(Channel)
 
         'Update duty cycle

@@ -88,7 +88,7 @@ Partial Public Class Form_CALRIVIK
                 For i As Int64 = 0 To DAQRecordNumber - 1
                     Call APIs.FFT_LoadInputFromShortArray_Real(PSF_FFTEngine.FFTLength, PSF_FFTEngine.InputRealArrayPtr, DAQRecordLength, RawData_CHC(i * DAQRecordLength), Flag_FFTApplyWindowFunction)
                     Call PSF_FFTEngine.Execute()
-                    Call APIs.DSP_CalculateFFTIntensity(PSFIntensity_CHC(i * PSF_FFTEngine.FFTLength / 2), PSF_FFTEngine.OutputComplexArrayPtr, PSF_FFTEngine.FFTLength, MaxFFTIntensity_CHC, Flag_Measurement, MeasuredSignalFrequency_CHC, MeasuredSignalPhase_CHD, MeasuredSNR_CHC)
+                    Call APIs.DSP_CalculateFFTIntensity(PSFIntensity_CHC(i * PSF_FFTEngine.FFTLength / 2), PSF_FFTEngine.OutputComplexArrayPtr, PSF_FFTEngine.FFTLength, MaxFFTIntensity_CHC, Flag_Measurement, MeasuredSignalFrequency_CHC, MeasuredSignalPhase_CHC, MeasuredSNR_CHC)
                 Next
                 'the followign is to calculated the average FFT intensity for these ADC records in the same data acquisition window.
                 Call APIs.DSP_AverageFFTIntensity(PSFIntensity_CHC(0), PSFIntensity_CHC(0), (PSF_FFTEngine.FFTLength / 2), DAQRecordNumber)
@@ -102,7 +102,7 @@ Partial Public Class Form_CALRIVIK
                     Call APIs.FFT_LoadInputFromShortArray_Real(PSF_FFTEngine.FFTLength, PSF_FFTEngine.InputRealArrayPtr, DAQRecordLength, RawData_CHC(DisplayLineID * DAQRecordLength), Flag_FFTApplyWindowFunction)
                 End If
                 Call PSF_FFTEngine.Execute()
-                Call APIs.DSP_CalculateFFTIntensity(PSFIntensity_CHC(0), PSF_FFTEngine.OutputComplexArrayPtr, PSF_FFTEngine.FFTLength, MaxFFTIntensity_CHC, Flag_Measurement, MeasuredSignalFrequency_CHC, MeasuredSignalPhase_CHD, MeasuredSNR_CHC)
+                Call APIs.DSP_CalculateFFTIntensity(PSFIntensity_CHC(0), PSF_FFTEngine.OutputComplexArrayPtr, PSF_FFTEngine.FFTLength, MaxFFTIntensity_CHC, Flag_Measurement, MeasuredSignalFrequency_CHC, MeasuredSignalPhase_CHC, MeasuredSNR_CHC)
             End If
 
             'the following is to calculate single-tone measurement.

@@ -16,7 +16,7 @@ namespace IxmeVia
 
         public IxmeVia()
         {
-            SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.UserPaint | ControlStyles.OptimizedDoubleBuffer, true);
+            SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.UserPaint | ControlStyles.Opaque, true);
             Canvas = new Canvas(Width, Height);
         }
 

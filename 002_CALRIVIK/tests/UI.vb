@@ -3,6 +3,18 @@ Imports System.Runtime.ExceptionServices
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: TestCollectionOrderer("CALRIVIK.Tests.StartFirstCloseLast", "CALRIVIK.Tests")>
+
+''' <summary>
+''' The tests are one user's session of the program: it starts once, first, and closes last.
+''' </summary>
+Public Class StartFirstCloseLast
+    Implements ITestCollectionOrderer
+
+    Public Function OrderTestCollections(collections As IEnumerable(Of Xunit.Abstractions.ITestCollection)) As IEnumerable(Of Xunit.Abstractions.ITestCollection) Implements ITestCollectionOrderer.OrderTestCollections
+        Return collections.OrderBy(Function(c) If(c.DisplayName.EndsWith(".StartTests"), 0, If(c.DisplayName.EndsWith(".ClosingTests"), 2, 1))).ThenBy(Function(c) c.DisplayName)
+    End Function
+End Class
 
 ''' <summary>
 ''' Runs the program's windows on one thread with a message loop, as the program does, and
@@ -91,6 +103,7 @@ Public Module UI
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
         ready.WaitOne()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Pump.Invoke(Sub() Application.ExitThread())
     End Sub
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)

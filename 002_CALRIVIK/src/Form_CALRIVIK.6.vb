@@ -287,6 +287,8 @@ Partial Public Class Form_CALRIVIK
     Private Sub ComboBox_SamplingRate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_SamplingRate.SelectedIndexChanged
         ' This only marks the change. The bandwidth loop applies it on its next pass.
         Flag_DAQParametersChanged = True
+        ' The time and frequency spans change with the rate, so the next frame rescales the display.
+        Flag_DataLengthChanged = True
     End Sub
 
 End Class

@@ -5,7 +5,7 @@ Public Class Dialog_Device
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button_OK.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub TreeView_System_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView_System.NodeMouseDoubleClick
@@ -19,7 +19,7 @@ Public Class Dialog_Device
                     ' The current card is closed before the new one is opened.
                     Form_CALRIVIK.CloseDAQ()
                     Form_CALRIVIK.OpenDAQ(SelectedCard)
-                    Me.Hide()
+                    Me.DialogResult = DialogResult.OK
                 End If
             End If
         End If

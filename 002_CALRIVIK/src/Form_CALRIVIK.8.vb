@@ -12,10 +12,20 @@ Partial Public Class Form_CALRIVIK
     ''' Shows, hides, enables and checks the channel controls to match the ADC count, the active
     ''' control channel and the display flags. With 2 ADCs only the C and D scale controls are
     ''' hidden. With 1 ADC only the active channel's controls stay usable, and the other channels'
-    ''' display boxes are unchecked. With 4 ADCs the per-channel controls are left as they are.
+    ''' display boxes are unchecked. With more than one ADC every channel's boxes, measurement page
+    ''' and scale controls are first made usable again, as a 1-ADC card opened before leaves them
+    ''' disabled and hidden; the boxes keep their checked state.
     ''' </summary>
     Private Sub UpdateGUI_UserControls()
         'update GUI controls (channel related controls)
+        If DAQNumberADCs > 1 Then
+            For Each c As Control In New Control() {CheckBox_DisplaySignal_CHA, CheckBox_DisplaySignal_CHB, CheckBox_DisplaySignal_CHC, CheckBox_DisplaySignal_CHD, CheckBox_DisplaySpectrum_CHA, CheckBox_DisplaySpectrum_CHB, CheckBox_DisplaySpectrum_CHC, CheckBox_DisplaySpectrum_CHD, TabPage1, TabPage2, TabPage3, TabPage4}
+                c.Enabled = True
+            Next
+            For Each c As Control In New Control() {Button_VerticalScale_CHA, Button_VerticalScale_CHB, Button_VerticalScale_CHC, Button_VerticalScale_CHD, TrackBar_Voltage_CHA, TrackBar_Voltage_CHB, TrackBar_Voltage_CHC, TrackBar_Voltage_CHD, Label_VBar_CHA, Label_VBar_CHB, Label_VBar_CHC, Label_VBar_CHD}
+                c.Visible = True
+            Next
+        End If
         If DAQNumberADCs = 2 Then
             Button_VerticalScale_CHC.Visible = False
             Button_VerticalScale_CHD.Visible = False
@@ -263,8 +273,9 @@ Partial Public Class Form_CALRIVIK
         End If
     End Sub
 
-    Private Sub NumUD_AWG_WFMFrequency_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMFrequency.Click
-        ' These IDs must match the cases in ReselectActiveControl and
+    Private Sub NumUD_AWG_WFMFrequency_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMFrequency.MouseUp
+        ' A click in a field's text reaches the NumericUpDown as MouseUp; Mono never raises its
+        ' Click. These IDs must match the cases in ReselectActiveControl and
         ' NumUD_Increment_ValueChanged.
         ReselectActiveControl(5)                    'frequency has ID = 5
     End Sub
@@ -343,7 +354,7 @@ Partial Public Class Form_CALRIVIK
         End Select
     End Sub
 
-    Private Sub NumUD_AWG_WFMAmplitude_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMAmplitude.Click
+    Private Sub NumUD_AWG_WFMAmplitude_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMAmplitude.MouseUp
         ReselectActiveControl(1)                    'amplitude has ID = 1
     End Sub
 
@@ -353,7 +364,7 @@ Partial Public Class Form_CALRIVIK
         End If
     End Sub
 
-    Private Sub NumUD_AWG_WFMOffset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMOffset.Click
+    Private Sub NumUD_AWG_WFMOffset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMOffset.MouseUp
         ReselectActiveControl(2)                    'offset has ID = 2
     End Sub
 
@@ -363,7 +374,7 @@ Partial Public Class Form_CALRIVIK
         End If
     End Sub
 
-    Private Sub NumUD_AWG_WFMPhase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMPhase.Click
+    Private Sub NumUD_AWG_WFMPhase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMPhase.MouseUp
         ReselectActiveControl(3)                    'phase has ID = 3
     End Sub
 
@@ -375,7 +386,7 @@ Partial Public Class Form_CALRIVIK
         End If
     End Sub
 
-    Private Sub NumUD_AWG_WFMDutycycle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMDutycycle.Click
+    Private Sub NumUD_AWG_WFMDutycycle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMDutycycle.MouseUp
         ReselectActiveControl(4)                    'duty cycle has ID = 4
     End Sub
 

@@ -29,6 +29,15 @@ Partial Public Class Form_CALRIVIK
             ' Takes the text after the first ": ". A header line without that separator throws
             ' IndexOutOfRangeException.
             f_ADC_Mode = Split(Dummy, ": ", -1, CompareMethod.Text)(1)
+            ' Another card's file is refused before its header replaces this card's settings.
+            If CardModelString <> f_ADC_Mode Then
+                f_StreamReader.Close()
+                MsgBox("File saved by different hardware.")
+                Exit Sub
+            End If
+            ' The capture held is given up first, so that no redraw raised below (the display line
+            ' follows the record number) reads the old buffers with the file's sizes.
+            Flag_DataAvailable = False
             Dummy = f_StreamReader.ReadLine()
             DAQRecordNumber = Format(Split(Dummy, ":", -1, CompareMethod.Text)(1))
             Dummy = f_StreamReader.ReadLine()
@@ -50,8 +59,7 @@ Partial Public Class Form_CALRIVIK
             TrackBar_Voltage_CHB.Maximum = TotalVoltagePoints
             TrackBar_Voltage_CHC.Maximum = TotalVoltagePoints
             TrackBar_Voltage_CHD.Maximum = TotalVoltagePoints
-            ' Only files written with the same card model string are loaded; otherwise the reader
-            ' is closed and nothing is read.
+            ' Only files written with the same card model string reach this point (see above).
             If CardModelString = f_ADC_Mode Then
                 ' Setting these values raises their ValueChanged events. NumericUpDown throws if
                 ' the value lies outside its Minimum..Maximum.
@@ -67,6 +75,9 @@ Partial Public Class Form_CALRIVIK
                 ' One-ADC layout: one line per sample index, a leading column that is skipped,
                 ' then one value per record.
                 If DAQNumberADCs = 1 Then
+                    ' The file holds the active channel's records (as saved), and only that
+                    ' channel is shown, so they go back into its buffer.
+                    Dim ActiveRawData As Short() = New Short()() {RawData_CHA, RawData_CHB, RawData_CHC, RawData_CHD}(ActiveCtrlChan)
                     For a = 0 To DAQRecordLength - 1
                         Dummy = f_StreamReader.ReadLine()
                         Dummy_Array = Split(Dummy, ",")
@@ -77,7 +88,7 @@ Partial Public Class Form_CALRIVIK
                                 ' Records are stored one after another: record b, sample a is at b
                                 ' * DAQRecordLength + a. For example, with length 1000, record 2
                                 ' sample 5 is at index 2005.
-                                RawData_CHA(b * DAQRecordLength + a) = Format(Dummy_Array(b + 1))
+                                ActiveRawData(b * DAQRecordLength + a) = Format(Dummy_Array(b + 1))
                             Next
                         Else
                             MsgBox("File read error!")
@@ -114,9 +125,6 @@ Partial Public Class Form_CALRIVIK
                 ZoomReset()
                 AdjustDisplayRange()
                 UpdateGUI_SignalDisplay()
-            Else
-                f_StreamReader.Close()
-                MsgBox("File saved by different hardware.")
             End If
         End If
     End Sub

@@ -356,9 +356,12 @@ int DAQ_CheckDMA(uint64_t *n_records, uint64_t *n_frames, float *mb_per_sec)
     return card ? 0 : -1;
 }
 
+/* The form passes the first of its debug values and shows them in debug mode: a running
+   counter, then the LED code last set. */
 int DAQ_GetDebugValue(int *v)
 {
-    *v = debug_counter;
+    v[0] = debug_counter;
+    v[1] = (int)led_code;
     return 0;
 }
 

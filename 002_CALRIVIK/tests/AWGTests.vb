@@ -50,8 +50,7 @@ Public Class AWGTests
                    f.TabControl1.SelectedTab = f.TabPage_DAQ
                    f.TabControl2.SelectedTab = f.TabPage_Measurement
                    f.Button_Measure.PerformClick()
-                   UI.Later(300, Sub() f.Button_Stop.PerformClick())
-                   f.Button_Start.PerformClick()
+                   Acquire(300)
                    f.Button_Measure.PerformClick()
                    Assert.Equal(0.8, CDbl(f.TextBox_MeasuredVpp_CHB.Text), 1)
                    Assert.Equal(-0.2, CDbl(f.TextBox_MeasuredSignalAverage_CHB.Text), 2)
@@ -105,13 +104,8 @@ Public Class AWGTests
     Public Sub TabIsDisabledOnTheCardWithoutGeneratorAndBackWithBothChannelsOnCard0()
         UI.Run(Sub()
                    Dim f = UI.MainForm
-                   Dim tree = Global.CALRIVIK.My.MyProject.Forms.Dialog_Device.TreeView_System
                    For Each card In {1, 0}
-                       UI.Later(100, Sub()
-                                         UI.Answer(DialogResult.Yes)
-                                         UI.Raise(tree, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0).Nodes(card), MouseButtons.Left, 2, 0, 0))
-                                     End Sub)
-                       f.Button_Devices.PerformClick()
+                       SwitchCard(card)
                        Assert.Equal(card = 0, f.TabPage_AWG.Enabled)
                    Next
                    Assert.Equal({"CH A", "CH B"}, f.ComboBox_AWGChannel.Items.Cast(Of String)())

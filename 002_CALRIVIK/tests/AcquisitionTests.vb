@@ -41,20 +41,6 @@ Public Class AcquisitionTests
         End Sub)
     End Sub
 
-    ' Start, and Stop ms later.
-    Private Shared Sub Acquire(ms As Integer)
-        UI.Later(ms, Sub() F.Button_Stop.PerformClick())
-        F.Button_Start.PerformClick()
-    End Sub
-
-    ' Devices, a double click on card id, Yes.
-    Private Shared Sub SwitchCard(id As Integer)
-        Dim tree = Global.CALRIVIK.My.MyProject.Forms.Dialog_Device.TreeView_System
-        UI.Answer(DialogResult.Yes)
-        UI.Later(200, Sub() UI.Raise(tree, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0).Nodes(id), MouseButtons.Left, 2, 0, 0)))
-        F.Button_Devices.PerformClick()
-    End Sub
-
     ' The data window's pixels, top row first.
     Private Shared Function Shot() As Integer()
         Dim w = F.DataWindow, all = New Rectangle(0, 0, w.Width, w.Height), px(w.Width * w.Height - 1) As Integer

@@ -4,11 +4,6 @@ Public Class DataFileTests
 
     Private Shared ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "calrivik-datafiles")).FullName
 
-    Private Shared Sub Acquire(f As Form_CALRIVIK)
-        UI.Later(300, Sub() f.Button_Stop.PerformClick())
-        f.Button_Start.PerformClick()
-    End Sub
-
     ''' <summary>Save... answered with a new file (an existing one would ask to overwrite).</summary>
     Private Shared Function Save(f As Form_CALRIVIK, name As String) As String()
         Dim file = Path.Combine(Folder, name)
@@ -21,16 +16,6 @@ Public Class DataFileTests
     Private Shared Sub Open(f As Form_CALRIVIK, name As String)
         UI.Answer(DialogResult.OK, Path.Combine(Folder, name))
         f.Button_Open.PerformClick()
-    End Sub
-
-    ''' <summary>Devices dialog: double-click the card under "DAQ System" and answer Yes.</summary>
-    Private Shared Sub SwitchCard(f As Form_CALRIVIK, card As Integer)
-        Dim tree = Global.CALRIVIK.My.MyProject.Forms.Dialog_Device.TreeView_System
-        UI.Later(100, Sub()
-                          UI.Answer(DialogResult.Yes)
-                          UI.Raise(tree, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0).Nodes(card), MouseButtons.Left, 2, 0, 0))
-                      End Sub)
-        f.Button_Devices.PerformClick()
     End Sub
 
     Private Shared Function Header(model As String, records As Integer, length As Integer, rate As String, range As Integer) As String()
@@ -46,7 +31,7 @@ Public Class DataFileTests
                    f.NumUD_DAQRecordNumber.Value = 2
                    f.NumUD_DisplayLine.Value = 1
                    f.CheckBox_DisplaySpectrum_CHB.Checked = True
-                   Acquire(f)
+                   Acquire(300)
                    Dim records = {RawData_CHA, RawData_CHB, RawData_CHC, RawData_CHD}.Select(Function(r) r.Take(6000).ToArray()).ToArray()
                    Dim spectrum = PSFIntensity_CHB.Take(2048).ToArray()
                    Dim timeEnd = CDbl(f.Label_DispTimeEnd.Text.Split(" "c)(0))
@@ -62,7 +47,7 @@ Public Class DataFileTests
                    f.ComboBox_SamplingRate.SelectedIndex = 0
                    f.NumUD_DAQRecordLength.Value = 1000
                    f.NumUD_DAQRecordNumber.Value = 3
-                   Acquire(f)
+                   Acquire(300)
                    f.NumUD_DisplayLine.Value = 2                            'Open pulls it back to 1
                    Open(f, "four.txt")
                    Assert.Equal(records, {RawData_CHA, RawData_CHB, RawData_CHC, RawData_CHD}.Select(Function(r) r.Take(6000).ToArray()))
@@ -81,11 +66,11 @@ Public Class DataFileTests
     Public Sub OneADCFileHoldsTheActiveChannelAtMost256RecordsAndOpensIntoIt()
         UI.Run(Sub()
                    Dim f = UI.MainForm
-                   SwitchCard(f, 1)
+                   SwitchCard(1)
                    f.ComboBox_InputChannel.SelectedIndex = 1                   'CH B
                    f.NumUD_DAQRecordLength.Value = 64
                    f.NumUD_DAQRecordNumber.Value = 300
-                   Acquire(f)
+                   Acquire(300)
                    Dim saved = RawData_CHB.Take(256 * 64).ToArray()
 
                    Dim lines = Save(f, "one.txt")
@@ -93,7 +78,7 @@ Public Class DataFileTests
                    Assert.Equal(6 + 64, lines.Length)
                    Assert.Equal("63," & String.Join(",", Enumerable.Range(0, 256).Select(Function(r) saved(r * 64 + 63))), lines.Last())
 
-                   Acquire(f)
+                   Acquire(300)
                    Open(f, "one.txt")
                    Assert.Equal(saved, RawData_CHB.Take(256 * 64))
                    Assert.Equal({64D, 256D}, {f.NumUD_DAQRecordLength.Value, f.NumUD_DAQRecordNumber.Value})
@@ -101,7 +86,7 @@ Public Class DataFileTests
                    f.ComboBox_InputChannel.SelectedIndex = 0
                    f.NumUD_DAQRecordLength.Value = 4096
                    f.NumUD_DAQRecordNumber.Value = 4
-                   SwitchCard(f, 0)
+                   SwitchCard(0)
                    Assert.Equal("LORVARA DAQ0754S", f.ToolStripStatusLabel_DAQModel.Text)
                End Sub)
     End Sub
@@ -110,7 +95,7 @@ Public Class DataFileTests
     Public Sub OpenRefusesOtherFilesWithoutTouchingTheCaptureAndReportsEachBadRow()
         UI.Run(Sub()
                    Dim f = UI.MainForm
-                   Acquire(f)
+                   Acquire(300)
                    Dim shown = {f.Button_TimeScale.Text, f.Button_VerticalScale_CHA.Text, f.NumUD_DAQRecordLength.Text}
                    File.WriteAllLines(Path.Combine(Folder, "notes.txt"), {"LORVARA DAQ notes", "Hardware model: LORVARA DAQ0754S"})
                    File.WriteAllLines(Path.Combine(Folder, "card1.txt"), Header("LORVARA DAQ0504M", 2, 8192, "50", 1000))

@@ -75,6 +75,20 @@ Public Module UI
         t.Start()
     End Sub
 
+    ''' <summary>Start on the main window, and Stop ms later.</summary>
+    Public Sub Acquire(ms As Integer)
+        Later(ms, Sub() MainForm.Button_Stop.PerformClick())
+        MainForm.Button_Start.PerformClick()
+    End Sub
+
+    ''' <summary>Devices, a double click on card id under "DAQ System", Yes.</summary>
+    Public Sub SwitchCard(id As Integer)
+        Dim tree = Global.CALRIVIK.My.MyProject.Forms.Dialog_Device.TreeView_System
+        Answer(DialogResult.Yes)
+        Later(200, Sub() Raise(tree, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0).Nodes(id), MouseButtons.Left, 2, 0, 0)))
+        MainForm.Button_Devices.PerformClick()
+    End Sub
+
     ''' <summary>Raises a control's event as the user's mouse or keys would, through its On... method.</summary>
     Public Sub Raise(target As Object, onMethod As String, args As EventArgs)
         target.GetType().GetMethod(onMethod, AnyMember, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})

@@ -37,6 +37,8 @@ Partial Public Class Form_CALRIVIK
 
     Sub CloseDAQ()
         DAQ_CloseDevice()
+        ' The capture came from this card; no redraw may read it with the next card's sizes.
+        Flag_DataAvailable = False
         Flag_BoardOpened = False
         ToolStripStatusLabel_BoardStatus.Text = "[Status: Card closed]"
     End Sub

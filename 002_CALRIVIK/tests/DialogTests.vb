@@ -81,6 +81,25 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub DevicesSwitchAfterACaptureGivesItUpAndLeavesTheOtherCardUsable()
+        UI.Run(Sub()
+                   Dim f = UI.MainForm
+                   f.NumUD_DAQRecordLength.Value = 1024 : f.NumUD_DAQRecordNumber.Value = 8
+                   f.CheckBox_DisplaySpectrum_CHA.Checked = True
+                   UI.Acquire(300)
+                   ' Card 1 opens with 4 records of 4096 samples, which pulls the display line to 3.
+                   f.NumUD_DisplayLine.Value = 7
+                   UI.SwitchCard(1)
+                   Assert.Equal({"LORVARA DAQ0504M", "[Status: OK]"}, {f.ToolStripStatusLabel_DAQModel.Text, f.ToolStripStatusLabel_BoardStatus.Text})
+                   Assert.False(Flag_DataAvailable)
+                   UI.Acquire(300)
+                   Assert.True(Flag_DataAvailable)
+                   f.CheckBox_DisplaySpectrum_CHA.Checked = False
+                   UI.SwitchCard(0)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BoardConfigurationShowsTheCardAndReadsAndWritesItsRegisters()
         UI.Run(Sub()
                    UI.MainForm.Btn_BoardConfiguration.PerformClick()

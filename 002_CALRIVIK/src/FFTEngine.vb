@@ -37,7 +37,7 @@ Public Class FFTEngine
 
         LoopCount = 10
         StartTime = MeasureTime()
-        For Counter = 1 To LoopCount - 1
+        For Counter = 1 To LoopCount
             Execute_FFT(FFTPlan)
         Next
         EndTime = MeasureTime()

@@ -560,15 +560,16 @@ Partial Public Class Form_CALRIVIK
                             Fso.Write(Info, 0, Info.Length)
                         Next
                     End If
-                    If DAQNumberADCs = 4 Then
+                    If DAQNumberADCs > 1 Then
                         For i = 0 To CInt(DAQRecordLength - 1)
                             Row = Format(i)
                             For j = 0 To NumRecords - 1
                                 ' For each record the four channels are written side by side. A
                                 ' line therefore holds the sample index followed by 4 * NumRecords
                                 ' values: A,B,C,D for record 0, then A,B,C,D for record 1, and so
-                                ' on.
-                                Row = Row & "," & Format(RawData_CHA(j * DAQRecordLength + i)) & "," & Format(RawData_CHB(j * DAQRecordLength + i)) & "," & Format(RawData_CHC(j * DAQRecordLength + i)) & "," & Format(RawData_CHD(j * DAQRecordLength + i))
+                                ' on. Two ADCs write A,B per record in the same way.
+                                Row = Row & "," & Format(RawData_CHA(j * DAQRecordLength + i)) & "," & Format(RawData_CHB(j * DAQRecordLength + i))
+                                If DAQNumberADCs = 4 Then Row = Row & "," & Format(RawData_CHC(j * DAQRecordLength + i)) & "," & Format(RawData_CHD(j * DAQRecordLength + i))
                             Next
                             Row = Row & Environment.NewLine
                             Info = New UTF8Encoding(True).GetBytes(Row)
@@ -580,7 +581,12 @@ Partial Public Class Form_CALRIVIK
             End If
         Catch ex As Exception
             ' Any failure from opening through writing ends here. The user sees the message, and
-            ' whatever rows were not yet written are left out of the file.
+            ' whatever rows were not yet written are left out of the file. The file is closed so
+            ' that it is not left locked; a close that fails on the same fault still releases it.
+            Try
+                If Fso IsNot Nothing Then Fso.Close()
+            Catch
+            End Try
             MsgBox("File save error!" & vbCrLf & ex.Message)
         End Try
     End Sub

@@ -53,7 +53,9 @@ Partial Public Class Form_CALRIVIK
             Frequency_Range_Signal = DAQSamplingRate / 2
             Dummy = f_StreamReader.ReadLine()
             Voltage_Range_Signal = Format(Split(Dummy, ":", -1, CompareMethod.Text)(1))
-            ' The record count is clamped to 512 after it is read from the header.
+            ' The record count is clamped to 512 after it is read from the header. The rows still
+            ' hold the header's count, so their columns are checked against that.
+            Dim f_RecordNumber As Integer = DAQRecordNumber
             If DAQRecordNumber > 512 Then DAQRecordNumber = 512
             TrackBar_Voltage_CHA.Maximum = TotalVoltagePoints
             TrackBar_Voltage_CHB.Maximum = TotalVoltagePoints
@@ -83,7 +85,7 @@ Partial Public Class Form_CALRIVIK
                         Dummy_Array = Split(Dummy, ",")
                         ' A line whose column count is not records + 1 is skipped with a message.
                         ' The loop continues, so every bad line shows its own message box.
-                        If Dummy_Array.Length = DAQRecordNumber + 1 Then
+                        If Dummy_Array.Length = f_RecordNumber + 1 Then
                             For b = 0 To DAQRecordNumber - 1
                                 ' Records are stored one after another: record b, sample a is at b
                                 ' * DAQRecordLength + a. For example, with length 1000, record 2
@@ -96,20 +98,22 @@ Partial Public Class Form_CALRIVIK
                     Next
                 End If
 
-                If DAQNumberADCs = 4 Then
+                If DAQNumberADCs > 1 Then
                     For a = 0 To DAQRecordLength - 1
                         Dummy = f_StreamReader.ReadLine()
                         Dummy_Array = Split(Dummy, ",")
                         ' Four-ADC layout: a leading column, then four columns per record in the
-                        ' order A, B, C, D. The "/" is floating-point, so a count that is not 1
-                        ' plus a multiple of 4 never matches. For example, 2 records need 9
-                        ' columns.
-                        If (Dummy_Array.Length - 1) / 4 = DAQRecordNumber Then
+                        ' order A, B, C, D (two ADCs: A, B). The "/" is floating-point, so a count
+                        ' that is not 1 plus a multiple of the ADC count never matches. For
+                        ' example, 2 records need 9 columns.
+                        If (Dummy_Array.Length - 1) / DAQNumberADCs = f_RecordNumber Then
                             For b = 0 To DAQRecordNumber - 1
-                                RawData_CHA(b * DAQRecordLength + a) = Format(Dummy_Array(4 * b + 1))
-                                RawData_CHB(b * DAQRecordLength + a) = Format(Dummy_Array(4 * b + 2))
-                                RawData_CHC(b * DAQRecordLength + a) = Format(Dummy_Array(4 * b + 3))
-                                RawData_CHD(b * DAQRecordLength + a) = Format(Dummy_Array(4 * b + 4))
+                                RawData_CHA(b * DAQRecordLength + a) = Format(Dummy_Array(DAQNumberADCs * b + 1))
+                                RawData_CHB(b * DAQRecordLength + a) = Format(Dummy_Array(DAQNumberADCs * b + 2))
+                                If DAQNumberADCs = 4 Then
+                                    RawData_CHC(b * DAQRecordLength + a) = Format(Dummy_Array(4 * b + 3))
+                                    RawData_CHD(b * DAQRecordLength + a) = Format(Dummy_Array(4 * b + 4))
+                                End If
                             Next
                         Else
                             MsgBox("File read error!")

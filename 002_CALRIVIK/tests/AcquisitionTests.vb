@@ -226,6 +226,7 @@ Public Class AcquisitionTests
 
     ' CH A carries the generator's 1 Vpp at 1000 kHz, CH B to D the card's own sines of
     ' (0.6 - 0.1 k) Vpp at 1187 (k + 1) kHz, each at a phase of its own that moves from run to run.
+    ' The second run measures on the mean of the record spectra.
     <Fact>
     Public Sub MeasureFillsEachChannelsBoxesFromItsOwnData()
         Session(Sub()
@@ -235,7 +236,7 @@ Public Class AcquisitionTests
             F.Button_Measure.PerformClick()
             Dim phases As String() = Nothing
             For Each again In {False, True}
-                If again Then Acquire(300)
+                If again Then F.ComboBox_AverageMethod.SelectedIndex = 1 : Acquire(300)
                 For k = 0 To 3
                     Dim vpp = If(k = 0, 1, 0.6 - 0.1 * k), kHz = If(k = 0, 1000, 75000 / 64 * 1.013 * (k + 1)), bin = 75000 / 4096
                     Assert.InRange(Double.Parse(Find("TextBox_MeasuredVpp_CH", k).Text), vpp - 0.01, vpp + 0.01)
@@ -245,6 +246,7 @@ Public Class AcquisitionTests
                 If again Then Assert.Equal(4, shown.Except(phases).Count())
                 phases = shown
             Next
+            F.ComboBox_AverageMethod.SelectedIndex = 0
         End Sub)
     End Sub
 

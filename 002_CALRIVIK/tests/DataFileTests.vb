@@ -55,6 +55,13 @@ Public Class DataFileTests
                    Assert.Equal({3000D, 2D, 1D}, {f.NumUD_DAQRecordLength.Value, f.NumUD_DAQRecordNumber.Value, f.NumUD_DisplayLine.Value})
                    Assert.InRange(CDbl(f.Label_DispTimeEnd.Text.Split(" "c)(0)), timeEnd - 0.1, timeEnd + 0.1)
 
+                   ' A board with two ADCs (no stand-in card has them) saves and opens A and B per record.
+                   DAQNumberADCs = 2
+                   Assert.Equal({"2999", CStr(records(0)(2999)), CStr(records(1)(2999)), CStr(records(0)(5999)), CStr(records(1)(5999))}, Save(f, "two.txt").Last().Split(","c))
+                   Open(f, "two.txt")
+                   DAQNumberADCs = 4
+                   Assert.Equal(records.Take(2), {RawData_CHA, RawData_CHB})
+
                    f.CheckBox_DisplaySpectrum_CHB.Checked = False
                    f.NumUD_DisplayLine.Value = 0
                    f.NumUD_DAQRecordLength.Value = 4096
@@ -111,6 +118,13 @@ Public Class DataFileTests
                    Open(f, "badrow.txt")
                    Assert.Equal({"File read error!"}, UI.Messages.Skip(2))
                    Assert.Equal({1S, 5S, 8S}, {RawData_CHA(0), RawData_CHA(2), RawData_CHD(2)})
+
+                   ' More records than the 512 kept: each row still holds all of them, and the first 512 load.
+                   Dim row = Function(a As Integer) a & "," & String.Join(",", Enumerable.Range(a, 4 * 600).Select(Function(v) v Mod 1000))
+                   File.WriteAllLines(Path.Combine(Folder, "many.txt"), Header("LORVARA DAQ0754S", 600, 16, "75", 2000).Concat(Enumerable.Range(0, 16).Select(row)))
+                   Open(f, "many.txt")
+                   Assert.Equal(3, UI.Messages.Count)
+                   Assert.Equal({512D, 48D}, {f.NumUD_DAQRecordNumber.Value, CDec(RawData_CHD(511 * 16 + 1))})
 
                    f.NumUD_DAQRecordLength.Value = 4096
                    f.NumUD_DAQRecordNumber.Value = 4

@@ -1,7 +1,7 @@
 /*
  * Stand-in of the card: replaces CALRIVIKEngine.dll, the driver library of the PCIe
  * data-acquisition card with its arbitrary waveform generator, so that CALRIVIK runs on a
- * machine without the card. Written from the calls in 002_CALRIVIK/src (APIs.vb and its
+ * machine without the card. Written from the calls in CALRIVIK/src (APIs.vb and its
  * callers). It is not a model of the hardware: it keeps what it is told, reads it back and
  * hands out plausible data.
  *

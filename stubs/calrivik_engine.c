@@ -537,7 +537,7 @@ static struct generator *generator(int ch)
     return card && ch >= 0 && ch < card->awg_channels ? &gen[ch] : NULL;
 }
 
-int AWG_GetnelNum(int *n)
+int AWG_GetChannelNum(int *n)
 {
     *n = card ? card->awg_channels : 0;
     return card ? 0 : -1;

@@ -104,7 +104,7 @@ Module APIs
     Public Declare Function DAQ_MeasureSignal Lib "CALRIVIKEngine.dll" (ByRef Signal As Short, ByVal Length As Integer, ByRef SignalVpp As Single, ByRef SignalVavg As Single, ByRef SignalVrms As Single) As Integer
     Public Declare Function DAQ_GetVerticalInfo Lib "CALRIVIKEngine.dll" (ByRef VoltageRange_mV As Single, ByRef FullScalePoints As Integer) As Integer
     'Arbitrary Waveform Generator-----------------------------------------------
-    Public Declare Function AWG_GetnelNum Lib "CALRIVIKEngine.dll" (ByRef ChanNum As Integer) As Integer
+    Public Declare Function AWG_GetChannelNum Lib "CALRIVIKEngine.dll" (ByRef ChanNum As Integer) As Integer
     Public Declare Function AWG_GetWaveformType Lib "CALRIVIKEngine.dll" (ByVal Channel As Integer, ByRef WfmType As Integer) As Integer
     Public Declare Function AWG_SetWaveformType Lib "CALRIVIKEngine.dll" (ByVal Channel As Integer, ByVal WfmType As Integer) As Integer
     Public Declare Function AWG_GetAmplitude Lib "CALRIVIKEngine.dll" (ByVal Channel As Integer, ByRef Amplitude As Single) As Integer

@@ -38,7 +38,7 @@ Module AWG
 
     Public Sub Init_AWG()
         'Read the current AWG channel number of the device
-        APIs.AWG_GetnelNum(AWG_TotalChannelNum)
+        APIs.AWG_GetChannelNum(AWG_TotalChannelNum)
 
         ' With zero channels reported, nothing is written to the device and the AWG tab is
         ' disabled.

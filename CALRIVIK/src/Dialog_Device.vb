@@ -4,7 +4,7 @@ Public Class Dialog_Device
         TreeView_System.ExpandAll()
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button_OK.Click
+    Private Sub Button_OK_Click(sender As System.Object, e As System.EventArgs) Handles Button_OK.Click
         Me.DialogResult = DialogResult.OK
     End Sub
 

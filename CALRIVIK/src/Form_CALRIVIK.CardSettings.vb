@@ -225,7 +225,7 @@ Partial Public Class Form_CALRIVIK
     ''' <summary>
     ''' The configuration form opens only after a board has been opened.
     ''' </summary>
-    Private Sub Button4_Click_1(sender As System.Object, e As System.EventArgs) Handles Btn_BoardConfiguration.Click
+    Private Sub Btn_BoardConfiguration_Click(sender As System.Object, e As System.EventArgs) Handles Btn_BoardConfiguration.Click
         If Flag_BoardOpened Then
             Form_BoardConfig.Show()
         End If

@@ -273,7 +273,7 @@ Partial Public Class Form_CALRIVIK
         End If
     End Sub
 
-    Private Sub NumUD_AWG_WFMFrequency_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMFrequency.MouseUp
+    Private Sub NumUD_AWG_WFMFrequency_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMFrequency.MouseUp
         ' A click in a field's text reaches the NumericUpDown as MouseUp; Mono never raises its
         ' Click. These IDs must match the cases in ReselectActiveControl and
         ' NumUD_Increment_ValueChanged.
@@ -354,7 +354,7 @@ Partial Public Class Form_CALRIVIK
         End Select
     End Sub
 
-    Private Sub NumUD_AWG_WFMAmplitude_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMAmplitude.MouseUp
+    Private Sub NumUD_AWG_WFMAmplitude_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMAmplitude.MouseUp
         ReselectActiveControl(1)                    'amplitude has ID = 1
     End Sub
 
@@ -364,7 +364,7 @@ Partial Public Class Form_CALRIVIK
         End If
     End Sub
 
-    Private Sub NumUD_AWG_WFMOffset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMOffset.MouseUp
+    Private Sub NumUD_AWG_WFMOffset_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMOffset.MouseUp
         ReselectActiveControl(2)                    'offset has ID = 2
     End Sub
 
@@ -374,7 +374,7 @@ Partial Public Class Form_CALRIVIK
         End If
     End Sub
 
-    Private Sub NumUD_AWG_WFMPhase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMPhase.MouseUp
+    Private Sub NumUD_AWG_WFMPhase_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMPhase.MouseUp
         ReselectActiveControl(3)                    'phase has ID = 3
     End Sub
 
@@ -386,7 +386,7 @@ Partial Public Class Form_CALRIVIK
         End If
     End Sub
 
-    Private Sub NumUD_AWG_WFMDutycycle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMDutycycle.MouseUp
+    Private Sub NumUD_AWG_WFMDutycycle_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUD_AWG_WFMDutycycle.MouseUp
         ReselectActiveControl(4)                    'duty cycle has ID = 4
     End Sub
 
@@ -449,7 +449,7 @@ Partial Public Class Form_CALRIVIK
         End If
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_About.Click
+    Private Sub Button_About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_About.Click
         Dialog_About.ShowDialog()
 
     End Sub

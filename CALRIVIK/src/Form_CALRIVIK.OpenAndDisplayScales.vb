@@ -585,11 +585,11 @@ Partial Public Class Form_CALRIVIK
 
     End Sub
 
-    Private Sub Button2_Click_1(sender As System.Object, e As System.EventArgs) Handles Button_Devices.Click
+    Private Sub Button_Devices_Click(sender As System.Object, e As System.EventArgs) Handles Button_Devices.Click
         Dialog_Device.ShowDialog()
     End Sub
 
-    Private Sub Button2_Click_2(sender As System.Object, e As System.EventArgs) Handles Button_StartStop.Click
+    Private Sub Button_StartStop_Click(sender As System.Object, e As System.EventArgs) Handles Button_StartStop.Click
         Flag_TestButton = Not Flag_TestButton
         If Flag_TestButton = True Then
             Acquisition_Continuous()

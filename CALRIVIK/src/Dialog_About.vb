@@ -1,20 +1,14 @@
 Public NotInheritable Class Dialog_About
 
     '--------------------------------------------------------------------------------
-    'File name   : Form_AboutBox.vb
+    'File name   : Dialog_About.vb
     'Created     : 9/6/2013
     'Description :Provides program version info to users.
     '--------------------------------------------------------------------------------
 
     Private Sub AboutBox_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Set the title of the form.
-        Dim applicationTitle As String
-        If My.Application.Info.Title <> "" Then
-            applicationTitle = My.Application.Info.Title
-        Else
-            applicationTitle = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
-        End If
-        Me.Text = String.Format("About")
+        Me.Text = "About"
 
         ' Initialize all of the text displayed on the About Box.
         LabelProductName.Text = My.Application.Info.ProductName

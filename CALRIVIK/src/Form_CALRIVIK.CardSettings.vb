@@ -92,25 +92,18 @@ Partial Public Class Form_CALRIVIK
 
         Dim BusID As Integer
         Dim FunctionID As Integer
-        Dim IRQID As Integer
         Dim SlotID As Integer
-        Dim DeviceInstanceID As Integer
-        Dim intBufferin As Integer
+        Dim DeviceNum As Integer
         Dim DeviceInstanceIDbuffer As Integer
-        Dim FunctionIDBuffer As Integer
-        Dim DeviceModelBuffer As Integer
+        Dim VendorIDBuffer As Integer
         Dim IrqIDBuffer As Integer
-        Dim strtemp As String
-        Dim intSlotID As Integer
-        Dim DeviceTypeIDBuffer As Integer
         Dim I As Integer
 
 
-        APIs.DAQ_CheckSystem(intBufferin)
-        If intBufferin > 0 Then
-            For I = 0 To intBufferin - 1    'scan all cards
-                APIs.DAQ_GetDeviceInfo(I, FunctionIDBuffer, DeviceInstanceIDbuffer, BusID, SlotID, FunctionID, IrqIDBuffer)
-                strtemp = "Device " + Format(I, "") + ": " + "Device ID:" + Format(DeviceInstanceIDbuffer, "") + "Bus ID:" + Format(BusID, "") + "slot ID:" + Format(SlotID, "") + "Funciton ID:" + Format(FunctionID, "") + "IRQ ID:" + Format(IrqIDBuffer, "")
+        APIs.DAQ_CheckSystem(DeviceNum)
+        If DeviceNum > 0 Then
+            For I = 0 To DeviceNum - 1    'scan all cards
+                APIs.DAQ_GetDeviceInfo(I, VendorIDBuffer, DeviceInstanceIDbuffer, BusID, SlotID, FunctionID, IrqIDBuffer)
                 APIs.DAQ_GetDeviceModel(I, DAQTypeID)
                 CardModelString = "PCIe Bus " + Format(BusID, "") + ": " + GetDAQDeviceModelString(DAQTypeID)
                 Dialog_Device.TreeView_System.Nodes.Item(0).Nodes.Add(CardModelString)

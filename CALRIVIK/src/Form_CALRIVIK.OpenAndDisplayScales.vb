@@ -14,7 +14,7 @@ Partial Public Class Form_CALRIVIK
             Dim f_StreamReader As StreamReader
             Dim Dummy As String
             Dim a, b As Integer
-            Dim f_ADC_Mode As String
+            Dim f_HardwareModel As String
             Dim Dummy_Array() As String
             f_FileName = f_OpenFileDialog.FileName()
             f_StreamReader = New StreamReader(f_FileName)
@@ -28,9 +28,9 @@ Partial Public Class Form_CALRIVIK
             Dummy = f_StreamReader.ReadLine()
             ' Takes the text after the first ": ". A header line without that separator throws
             ' IndexOutOfRangeException.
-            f_ADC_Mode = Split(Dummy, ": ", -1, CompareMethod.Text)(1)
+            f_HardwareModel = Split(Dummy, ": ", -1, CompareMethod.Text)(1)
             ' Another card's file is refused before its header replaces this card's settings.
-            If CardModelString <> f_ADC_Mode Then
+            If CardModelString <> f_HardwareModel Then
                 f_StreamReader.Close()
                 MsgBox("File saved by different hardware.")
                 Exit Sub
@@ -62,7 +62,7 @@ Partial Public Class Form_CALRIVIK
             TrackBar_Voltage_CHC.Maximum = TotalVoltagePoints
             TrackBar_Voltage_CHD.Maximum = TotalVoltagePoints
             ' Only files written with the same card model string reach this point (see above).
-            If CardModelString = f_ADC_Mode Then
+            If CardModelString = f_HardwareModel Then
                 ' Setting these values raises their ValueChanged events. NumericUpDown throws if
                 ' the value lies outside its Minimum..Maximum.
                 NumUD_DAQRecordLength.Value = DAQRecordLength
@@ -111,8 +111,8 @@ Partial Public Class Form_CALRIVIK
                                 RawData_CHA(b * DAQRecordLength + a) = Format(Dummy_Array(DAQNumberADCs * b + 1))
                                 RawData_CHB(b * DAQRecordLength + a) = Format(Dummy_Array(DAQNumberADCs * b + 2))
                                 If DAQNumberADCs = 4 Then
-                                    RawData_CHC(b * DAQRecordLength + a) = Format(Dummy_Array(4 * b + 3))
-                                    RawData_CHD(b * DAQRecordLength + a) = Format(Dummy_Array(4 * b + 4))
+                                    RawData_CHC(b * DAQRecordLength + a) = Format(Dummy_Array(DAQNumberADCs * b + 3))
+                                    RawData_CHD(b * DAQRecordLength + a) = Format(Dummy_Array(DAQNumberADCs * b + 4))
                                 End If
                             Next
                         Else
@@ -541,36 +541,36 @@ Partial Public Class Form_CALRIVIK
     Private Sub Label_DispTimeCenter_TextChanged(sender As System.Object, e As System.EventArgs) Handles Label_DispTimeCenter.TextChanged
         ' This is rerun on text and visibility changes so the label stays centred over DataWindow
         ' for its current width.
-        Label_DispTimeCenter.Left = CType(DataWindow, Control).Left + DataWindow.Width / 2 - Label_DispTimeCenter.Width / 2
+        Label_DispTimeCenter.Left = DataWindow.Left + DataWindow.Width / 2 - Label_DispTimeCenter.Width / 2
     End Sub
 
     Private Sub Label_DispFrequencyCenter_TextChanged(sender As System.Object, e As System.EventArgs) Handles Label_DispFrequencyCenter.TextChanged
-        Label_DispFrequencyCenter.Left = CType(DataWindow, Control).Left + DataWindow.Width / 2 - Label_DispFrequencyCenter.Width / 2
+        Label_DispFrequencyCenter.Left = DataWindow.Left + DataWindow.Width / 2 - Label_DispFrequencyCenter.Width / 2
     End Sub
 
     Private Sub Label_DispTimeEnd_TextChanged(sender As System.Object, e As System.EventArgs) Handles Label_DispTimeEnd.TextChanged
         ' Right-aligned, ending 22 px inside the right edge of DataWindow.
-        Label_DispTimeEnd.Left = CType(DataWindow, Control).Left + DataWindow.Width - Label_DispTimeEnd.Width - 22
+        Label_DispTimeEnd.Left = DataWindow.Left + DataWindow.Width - Label_DispTimeEnd.Width - 22
     End Sub
 
     Private Sub Label_DispFrequencyEnd_TextChanged(sender As System.Object, e As System.EventArgs) Handles Label_DispFrequencyEnd.TextChanged
-        Label_DispFrequencyEnd.Left = CType(DataWindow, Control).Left + DataWindow.Width - Label_DispFrequencyEnd.Width - 22
+        Label_DispFrequencyEnd.Left = DataWindow.Left + DataWindow.Width - Label_DispFrequencyEnd.Width - 22
     End Sub
 
     Private Sub Label_DispFrequencyEnd_VisibleChanged(sender As Object, e As System.EventArgs) Handles Label_DispFrequencyEnd.VisibleChanged
-        Label_DispFrequencyEnd.Left = CType(DataWindow, Control).Left + DataWindow.Width - Label_DispFrequencyEnd.Width - 22
+        Label_DispFrequencyEnd.Left = DataWindow.Left + DataWindow.Width - Label_DispFrequencyEnd.Width - 22
     End Sub
 
     Private Sub Label_DispTimeEnd_VisibleChanged(sender As Object, e As System.EventArgs) Handles Label_DispTimeEnd.VisibleChanged
-        Label_DispTimeEnd.Left = CType(DataWindow, Control).Left + DataWindow.Width - Label_DispTimeEnd.Width - 22
+        Label_DispTimeEnd.Left = DataWindow.Left + DataWindow.Width - Label_DispTimeEnd.Width - 22
     End Sub
 
     Private Sub Label_DispFrequencyCenter_VisibleChanged(sender As Object, e As System.EventArgs) Handles Label_DispFrequencyCenter.VisibleChanged
-        Label_DispFrequencyCenter.Left = CType(DataWindow, Control).Left + DataWindow.Width / 2 - Label_DispFrequencyCenter.Width / 2
+        Label_DispFrequencyCenter.Left = DataWindow.Left + DataWindow.Width / 2 - Label_DispFrequencyCenter.Width / 2
     End Sub
 
     Private Sub Label_DispTimeCenter_VisibleChanged(sender As Object, e As System.EventArgs) Handles Label_DispTimeCenter.VisibleChanged
-        Label_DispTimeCenter.Left = CType(DataWindow, Control).Left + DataWindow.Width / 2 - Label_DispTimeCenter.Width / 2
+        Label_DispTimeCenter.Left = DataWindow.Left + DataWindow.Width / 2 - Label_DispTimeCenter.Width / 2
     End Sub
 
     Private Sub Button_Zoom_Click(sender As System.Object, e As System.EventArgs) Handles Button_Zoom.Click

@@ -132,9 +132,9 @@ Partial Public Class Form_CALRIVIK
     Private Sub DataWindow_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataWindow.MouseDown
         Dim x_mouse, y_mouse As Integer
         Dim range_x, center_x As Integer
-        Dim center_time As Single
+        Dim range_time As Single
         Dim range_y, center_y As Integer
-        Dim center_voltage As Single
+        Dim range_voltage As Single
         'Check Data Available Flag and Mouse Button
         If GlobalVariables.Flag_DataAvailable And e.Button = System.Windows.Forms.MouseButtons.Left Then
             x_mouse = e.X
@@ -210,10 +210,9 @@ Partial Public Class Form_CALRIVIK
                             'For Each Voltage, Display Range by Mouse Selection on Data Window
                             range_x = CInt(((ZoomWindow_X2 - ZoomWindow_X1) / Disp_Window_Width) * disp_range_x)
                             center_x = CInt(disp_start_x + ((ZoomWindow_X1 - Disp_Frame_Size) / Disp_Window_Width) * disp_range_x + range_x / 2)
-                            ' center_time is the time span covered by the selection, not a center
-                            ' time. One tenth of it is passed to SelectTimeScale.
-                            center_time = ((ZoomWindow_X2 - ZoomWindow_X1) / Disp_Window_Width) * Time_Range_Display
-                            TimeScaleID = SelectTimeScale(center_time / 10)
+                            ' The selection's time span; one tenth of it is passed to SelectTimeScale.
+                            range_time = ((ZoomWindow_X2 - ZoomWindow_X1) / Disp_Window_Width) * Time_Range_Display
+                            TimeScaleID = SelectTimeScale(range_time / 10)
 
                             If center_x < 0 Then center_x = 0
                             ' Clamps to [0, Maximum] because assigning an out-of-range
@@ -228,8 +227,8 @@ Partial Public Class Form_CALRIVIK
                             If GlobalVariables.DAQNumberADCs = 1 Then
                                 range_y = CInt(((ZoomWindow_Y2 - ZoomWindow_Y1) / Disp_Window_Height) * disp_range_y(GlobalVariables.ActiveCtrlChan))
                                 center_y = CInt(disp_start_y(GlobalVariables.ActiveCtrlChan) + ((ZoomWindow_Y1 - Disp_Frame_Size) / Disp_Window_Height) * disp_range_y(GlobalVariables.ActiveCtrlChan) + range_y / 2)
-                                center_voltage = ((ZoomWindow_Y2 - ZoomWindow_Y1) / Disp_Window_Height) * Voltage_Range_Display(GlobalVariables.ActiveCtrlChan)
-                                VoltageScaleID(GlobalVariables.ActiveCtrlChan) = SelectVoltageScale(GlobalVariables.ActiveCtrlChan, center_voltage / 10)
+                                range_voltage = ((ZoomWindow_Y2 - ZoomWindow_Y1) / Disp_Window_Height) * Voltage_Range_Display(GlobalVariables.ActiveCtrlChan)
+                                VoltageScaleID(GlobalVariables.ActiveCtrlChan) = SelectVoltageScale(GlobalVariables.ActiveCtrlChan, range_voltage / 10)
                                 If center_y < 0 Then center_y = 0
                                 ' Clamps against CHA's Maximum for every channel, so all four
                                 ' voltage trackbars must share the same Maximum.
@@ -253,8 +252,8 @@ Partial Public Class Form_CALRIVIK
                                 For ch As Int64 = 0 To GlobalVariables.DAQNumberADCs - 1
                                     range_y = CInt(((ZoomWindow_Y2 - ZoomWindow_Y1) / Disp_Window_Height) * disp_range_y(ch))
                                     center_y = CInt(disp_start_y(ch) + ((ZoomWindow_Y1 - Disp_Frame_Size) / Disp_Window_Height) * disp_range_y(ch) + range_y / 2)
-                                    center_voltage = ((ZoomWindow_Y2 - ZoomWindow_Y1) / Disp_Window_Height) * Voltage_Range_Display(ch)
-                                    VoltageScaleID(ch) = SelectVoltageScale(ch, center_voltage / 10)
+                                    range_voltage = ((ZoomWindow_Y2 - ZoomWindow_Y1) / Disp_Window_Height) * Voltage_Range_Display(ch)
+                                    VoltageScaleID(ch) = SelectVoltageScale(ch, range_voltage / 10)
                                     If center_y < 0 Then center_y = 0
                                     ' Uses CHA's Maximum for every channel, the same as the
                                     ' single-ADC branch.
